@@ -111,7 +111,7 @@ Partial Public Class frmMain
     Friend Sub UpdateMasterPasswordDataTable(ByVal strMasterPassword As String)
 
         If dtMasterPassword.Rows.Count > 0 Then
-            dtMasterPassword.Rows(0).Delete()
+            dtMasterPassword.Rows.RemoveAt(0)
         End If
         dtMasterPassword.Rows.Add(CType(strMasterPassword, Object))
 
