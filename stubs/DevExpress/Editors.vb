@@ -112,6 +112,31 @@ Namespace Global.DevExpress.XtraEditors
         Inherits Form
 
         Public ReadOnly Property LookAndFeel As New Global.DevExpress.LookAndFeel.UserLookAndFeel
+
+        ''' <summary>
+        ''' Keeps the client size, as Windows does: Mono keeps the outer size instead when a dialog
+        ''' without a control box gets its first caption, which cut off its buttons.
+        ''' </summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                Dim size As Size = ClientSize
+                MyBase.Text = value
+                ClientSize = size
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gives the keyboard back to the active control when a modal dialog or message box over
+        ''' this form ends: without a window manager Mono does not reactivate the form, so its
+        ''' keys and shortcuts went nowhere.
+        ''' </summary>
+        Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+            MyBase.OnEnabledChanged(e)
+            If Enabled AndAlso ActiveControl IsNot Nothing Then ActiveControl.Focus()
+        End Sub
     End Class
 
     Public NotInheritable Class XtraMessageBox
