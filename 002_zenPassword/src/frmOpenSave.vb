@@ -282,6 +282,7 @@ Public Class frmOpenSave
 #Region " BeforeExpand / AfterExpand / AfterCollapse "
 
     Private Sub treeList1_BeforeExpand(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.BeforeExpandEventArgs) Handles TreeList1.BeforeExpand
+        If e.Node.Tag Is Nothing Then Exit Sub
         Dim c As Cursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' load subfolders
