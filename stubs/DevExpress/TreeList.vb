@@ -182,6 +182,7 @@ Namespace Global.DevExpress.XtraTreeList
         Public Shadows Event AfterExpand As EventHandler(Of NodeEventArgs)
         Public Shadows Event AfterCollapse As EventHandler(Of NodeEventArgs)
         Public Event AfterFocusNode As EventHandler(Of NodeEventArgs)
+        Private disposedFocusedNode As Nodes.TreeListNode
 
         Public Sub New()
             DrawMode = TreeViewDrawMode.OwnerDrawText
@@ -197,8 +198,13 @@ Namespace Global.DevExpress.XtraTreeList
             End Set
         End Property
 
+        ''' <summary>
+        ''' Still readable once the tree is disposed: Mono raises a modal form's FormClosed inside Close,
+        ''' so frmOpenSave disposes the tree while its KeyDown (Escape) goes on using it.
+        ''' </summary>
         Public Property FocusedNode As Nodes.TreeListNode
             Get
+                If IsDisposed Then Return disposedFocusedNode
                 Return If(SelectedNode Is Nothing, Nothing, TryCast(SelectedNode.Tag, Nodes.TreeListNode))
             End Get
             Set(ByVal value As Nodes.TreeListNode)
@@ -232,11 +238,19 @@ Namespace Global.DevExpress.XtraTreeList
             Return Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex)
         End Function
 
-        ''' <summary>The node's text is its first visible column; the others follow at their columns' offsets.</summary>
+        ''' <summary>
+        ''' The node's text is its first visible column, highlighted when selected (Mono's default drawing
+        ''' leaves it white on white in a focused tree); the others follow at their columns' offsets.
+        ''' </summary>
         Protected Overrides Sub OnDrawNode(ByVal e As DrawTreeNodeEventArgs)
-            e.DrawDefault = True
             Dim node As Nodes.TreeListNode = TryCast(e.Node.Tag, Nodes.TreeListNode)
             If node Is Nothing OrElse e.Bounds.IsEmpty Then Return
+            Dim textBrush As Brush = SystemBrushes.WindowText
+            If (e.State And TreeNodeStates.Selected) <> 0 Then
+                e.Graphics.FillRectangle(If(Focused, SystemBrushes.Highlight, SystemBrushes.Control), e.Node.Bounds)
+                If Focused Then textBrush = SystemBrushes.HighlightText
+            End If
+            e.Graphics.DrawString(e.Node.Text, Font, textBrush, e.Node.Bounds)
             Dim x As Integer = 0
             For Each column As Columns.TreeListColumn In VisibleColumns()
                 If x > 0 Then TextRenderer.DrawText(e.Graphics, Convert.ToString(node(Columns.IndexOf(column))), Font, New Point(x, e.Bounds.Top), ForeColor)
@@ -260,9 +274,24 @@ Namespace Global.DevExpress.XtraTreeList
             RaiseEvent AfterCollapse(Me, New NodeEventArgs(TryCast(e.Node.Tag, Nodes.TreeListNode)))
         End Sub
 
+        ''' <summary>A click in a row's other columns focuses its node too, as a tree list's cells do.</summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Dim node As TreeNode = TopNode
+            While node IsNot Nothing AndAlso node.Bounds.Bottom <= e.Y
+                node = node.NextVisibleNode
+            End While
+            If node IsNot Nothing AndAlso node.Bounds.Top <= e.Y AndAlso e.X > node.Bounds.Right Then SelectedNode = node
+        End Sub
+
         Protected Overrides Sub OnAfterSelect(ByVal e As TreeViewEventArgs)
             MyBase.OnAfterSelect(e)
             RaiseEvent AfterFocusNode(Me, New NodeEventArgs(FocusedNode))
+        End Sub
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            disposedFocusedNode = FocusedNode
+            MyBase.Dispose(disposing)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
