@@ -137,6 +137,29 @@ Namespace Global.DevExpress.XtraEditors
             MyBase.OnEnabledChanged(e)
             If Enabled AndAlso ActiveControl IsNot Nothing Then ActiveControl.Focus()
         End Sub
+
+        Private m_WindowState As FormWindowState
+
+        ''' <summary>
+        ''' Raises ClientSizeChanged when the state is set and reads back the state set, as Windows
+        ''' does: Mono's X11 driver leaves minimizing to a window manager and raises neither.
+        ''' </summary>
+        Public Shadows Property WindowState As FormWindowState
+            Get
+                Return m_WindowState
+            End Get
+            Set(ByVal value As FormWindowState)
+                m_WindowState = value
+                MyBase.WindowState = value
+                OnClientSizeChanged(EventArgs.Empty)
+            End Set
+        End Property
+
+        ''' <summary>Mono ignores WM_CLOSE on a disabled form (Windows does not), so such a form is enabled first.</summary>
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If m.Msg = &H10 AndAlso Not Enabled Then Enabled = True
+            MyBase.WndProc(m)
+        End Sub
     End Class
 
     Public NotInheritable Class XtraMessageBox

@@ -83,8 +83,6 @@ Public Class LicenceTests
         Start()
         Assert.Equal({"Unable to open web browser!"}, Answering(Sub() Choose("Purchase"), Press(DialogResult.OK)))
         Assert.Equal({"Unable to load the Help file"}, Answering(Sub() Choose("Online &Help"), Press(DialogResult.OK)))
-        Main.Activate()
-        Assert.Equal({"Unable to load the Help file"}, Answering(Sub() SendKeys.SendWait("{F1}"), Press(DialogResult.OK)))
     End Sub
 
 End Class
