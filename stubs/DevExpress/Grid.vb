@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress XtraGrid, which no registry serves: the grid control is a DataGridView that
-' its GridView fills with columns, formats, filters from an auto filter row and lays out.
+' its GridView fills with columns and with the rows of the bound DataView, formats, filters from an auto
+' filter row and lays out.
 Imports System.Data
 Imports System.Text.RegularExpressions
 Imports DevExpress.XtraGrid.Columns
@@ -31,6 +32,28 @@ Namespace Global.DevExpress.XtraGrid
         Public Property MenuManager As Object
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property ViewCollection As New List(Of Views.Base.BaseView)
+        Private source As Object
+
+        ''' <summary>
+        ''' The DataView shown. Mono's DataGridView mishandles a bound DataView (its new row adds records twice
+        ''' and jumps away after each cell; records that the sort inserts land at the end), so the grid stays
+        ''' unbound and its GridView fills the rows.
+        ''' </summary>
+        Public Shadows Property DataSource As Object
+            Get
+                Return source
+            End Get
+            Set(ByVal value As Object)
+                source = value
+                CType(MainView, Views.Grid.GridView).Bind()
+            End Set
+        End Property
+
+        ''' <summary>Mono's grid starts editing on a letter's key-up too, so a menu shortcut such as Ctrl+D left a cell in edit mode: key-ups start nothing.</summary>
+        Protected Overrides Function ProcessKeyEventArgs(ByRef m As Message) As Boolean
+            If m.Msg = &H101 AndAlso Not IsCurrentCellInEditMode Then Return False
+            Return MyBase.ProcessKeyEventArgs(m)
+        End Function
     End Class
 
 End Namespace
@@ -88,14 +111,14 @@ Namespace Global.DevExpress.XtraGrid.Columns
             End Set
         End Property
 
-        ''' <summary>The data field shown; a bound grid is bound again to show it.</summary>
+        ''' <summary>The data field shown; the grid is filled again to show it.</summary>
         Public Property FieldName As String
             Get
                 Return Column.DataPropertyName
             End Get
             Set(ByVal value As String)
                 Column.DataPropertyName = value
-                If View IsNot Nothing Then View.Rebind()
+                If View IsNot Nothing Then View.Bind()
             End Set
         End Property
     End Class
@@ -200,6 +223,9 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
 
         Private ReadOnly filtered As New List(Of GridColumn)
         Private criteria As String
+        Private view As DataView
+        Private sortColumn As GridColumn
+        Private sortOrder As SortOrder
         Public Property GridControl As XtraGrid.GridControl
         Public ReadOnly Property Columns As New List(Of GridColumn)
         Public ReadOnly Property SortInfo As New List(Of GridColumnSortInfo)
@@ -216,10 +242,11 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
         Public Overrides Sub EndInit()
             Dim grid As XtraGrid.GridControl = GridControl
             grid.AutoGenerateColumns = False
-            grid.AllowUserToAddRows = OptionsView.NewItemRowPosition <> NewItemRowPosition.None
+            grid.AllowUserToAddRows = False
+            grid.AllowUserToDeleteRows = False
             For Each column As GridColumn In Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex)
                 column.View = Me
-                If column.OptionsColumn.AllowSort = Utils.DefaultBoolean.False Then column.Column.SortMode = DataGridViewColumnSortMode.NotSortable
+                column.Column.SortMode = If(column.OptionsColumn.AllowSort = Utils.DefaultBoolean.False, DataGridViewColumnSortMode.NotSortable, DataGridViewColumnSortMode.Programmatic)
                 grid.Columns.Add(column.Column)
                 If OptionsView.ShowAutoFilterRow AndAlso column.OptionsFilter.AllowAutoFilter Then
                     column.FilterBox = New TextBox()
@@ -229,51 +256,102 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
             Next
             If OptionsView.ShowAutoFilterRow Then
                 grid.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-                grid.ColumnHeadersHeight = 46
+                grid.ColumnHeadersHeight = 60
                 grid.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.TopLeft
                 AddHandler grid.Paint, AddressOf PlaceFilterBoxes
             End If
             AddHandler grid.CellFormatting, AddressOf FormatCell
             AddHandler grid.CellPainting, AddressOf PaintButton
-            AddHandler grid.CellMouseDown, AddressOf PressButton
+            AddHandler grid.CellMouseClick, AddressOf PressButton
             AddHandler grid.EditingControlShowing, AddressOf ShowEditor
-            AddHandler grid.CellEndEdit, Sub() grid.BeginInvoke(New MethodInvoker(AddressOf PostFocusedRow))
-            AddHandler grid.DataSourceChanged, AddressOf ApplySortInfo
+            AddHandler grid.CellEndEdit, AddressOf EndCellEdit
+            AddHandler grid.ColumnHeaderMouseClick, AddressOf SortByHeader
+            If SortInfo.Count > 0 Then SortBy(SortInfo(0).Column, If(SortInfo(0).SortOrder = Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.Ascending))
         End Sub
 
         Private Function ColumnAt(ByVal index As Integer) As GridColumn
             Return Columns.Find(Function(c) c.Column.Index = index AndAlso c.Column.DataGridView IsNot Nothing)
         End Function
 
-        Friend Sub Rebind()
-            Dim source As Object = GridControl.DataSource
-            If source Is Nothing Then Return
-            GridControl.DataSource = Nothing
-            GridControl.DataSource = source
+        ''' <summary>Shows the grid control's DataView, sorted by the view's sort column.</summary>
+        Friend Sub Bind()
+            If view IsNot Nothing Then RemoveHandler view.ListChanged, AddressOf Fill
+            view = TryCast(GridControl.DataSource, DataView)
+            If view IsNot Nothing Then AddHandler view.ListChanged, AddressOf Fill
+            SortBy(sortColumn, sortOrder)
+            Fill(Nothing, Nothing)
         End Sub
 
-        Private Sub ApplySortInfo(ByVal sender As Object, ByVal e As EventArgs)
-            If GridControl.DataSource Is Nothing Then Return
-            For Each info As GridColumnSortInfo In SortInfo
-                If info.Column.FieldName <> "" Then GridControl.Sort(info.Column.Column, If(info.SortOrder = Data.ColumnSortOrder.Descending, ListSortDirection.Descending, ListSortDirection.Ascending))
-            Next
-        End Sub
-
-        ''' <summary>Posts the focused row's edits to the data source; the focus follows the row where the sort moves it.</summary>
-        Private Sub PostFocusedRow()
+        ''' <summary>Fills the grid with the view's records, each row's Tag its DataRow, and an empty row at the bottom; the focus stays on its record.</summary>
+        Private Sub Fill(ByVal sender As Object, ByVal e As EventArgs)
             Dim grid As XtraGrid.GridControl = GridControl
-            If grid.CurrentRow Is Nothing OrElse grid.IsCurrentCellInEditMode Then Return
-            Dim item As DataRowView = TryCast(grid.CurrentRow.DataBoundItem, DataRowView)
-            If item Is Nothing Then Return
-            Dim columnIndex As Integer = grid.CurrentCell.ColumnIndex
-            grid.BindingContext(grid.DataSource).EndCurrentEdit()
-            For Each row As DataGridViewRow In grid.Rows
-                Dim rowItem As DataRowView = TryCast(row.DataBoundItem, DataRowView)
-                If rowItem IsNot Nothing AndAlso rowItem.Row Is item.Row Then
-                    grid.CurrentCell = row.Cells(columnIndex)
-                    Exit For
-                End If
+            Dim focused As DataRow = Nothing
+            Dim rowIndex As Integer = -1
+            Dim columnIndex As Integer = 0
+            If grid.CurrentCell IsNot Nothing Then
+                focused = TryCast(grid.CurrentRow.Tag, DataRow)
+                rowIndex = grid.CurrentCell.RowIndex
+                columnIndex = grid.CurrentCell.ColumnIndex
+            End If
+            grid.EndEdit()
+            grid.Rows.Clear()
+            If view IsNot Nothing Then
+                For Each item As DataRowView In view
+                    Dim row As DataGridViewRow = grid.Rows(grid.Rows.Add())
+                    row.Tag = item.Row
+                    For Each column As GridColumn In Columns.Where(Function(c) c.FieldName <> "" AndAlso c.Column.DataGridView IsNot Nothing)
+                        row.Cells(column.Column.Index).Value = item(column.FieldName)
+                    Next
+                Next
+            End If
+            If OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso grid.Columns.Count > 0 Then grid.Rows.Add()
+            Dim found As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Tag IsNot Nothing AndAlso r.Tag Is focused)
+            If found IsNot Nothing Then
+                rowIndex = found.Index
+            ElseIf focused Is Nothing AndAlso rowIndex >= 0 Then
+                rowIndex = grid.RowCount - 1
+            End If
+            rowIndex = Math.Min(rowIndex, grid.RowCount - 1)
+            If rowIndex >= 0 Then grid.CurrentCell = grid(columnIndex, rowIndex)
+        End Sub
+
+        Private Sub SortBy(ByVal column As GridColumn, ByVal order As SortOrder)
+            sortColumn = column
+            sortOrder = order
+            If column Is Nothing Then Return
+            For Each c As GridColumn In Columns
+                c.Column.HeaderCell.SortGlyphDirection = If(c Is column, order, SortOrder.None)
             Next
+            If view IsNot Nothing AndAlso column.FieldName <> "" Then view.Sort = "[" & column.FieldName & "]" & If(order = SortOrder.Descending, " DESC", "")
+        End Sub
+
+        Private Sub SortByHeader(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
+            Dim column As GridColumn = ColumnAt(e.ColumnIndex)
+            If column.Column.SortMode = DataGridViewColumnSortMode.NotSortable Then Return
+            SortBy(column, If(column Is sortColumn AndAlso sortOrder = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending))
+        End Sub
+
+        ''' <summary>An edited cell is written to its record once the grid has moved on.</summary>
+        Private Sub EndCellEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+            Dim row As DataGridViewRow = GridControl.Rows(e.RowIndex)
+            GridControl.BeginInvoke(New MethodInvoker(Sub() PostCell(row, e.ColumnIndex)))
+        End Sub
+
+        ''' <summary>Writes the cell's text to its record; text typed into the empty bottom row makes a new record.</summary>
+        Private Sub PostCell(ByVal row As DataGridViewRow, ByVal columnIndex As Integer)
+            Dim column As GridColumn = ColumnAt(columnIndex)
+            If view Is Nothing OrElse Not GridControl.Rows.Contains(row) OrElse column Is Nothing OrElse column.FieldName = "" Then Return
+            Dim value As Object = row.Cells(columnIndex).Value
+            If Convert.ToString(value) = "" Then value = DBNull.Value
+            Dim record As DataRow = TryCast(row.Tag, DataRow)
+            If record Is Nothing AndAlso Not IsDBNull(value) Then
+                record = view.Table.NewRow()
+                record(column.FieldName) = value
+                row.Tag = record
+                view.Table.Rows.Add(record)
+            ElseIf record IsNot Nothing AndAlso Not record(column.FieldName).Equals(value) Then
+                record(column.FieldName) = value
+            End If
         End Sub
 
 #Region "Display"
@@ -351,7 +429,6 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
                 End If
             Next
             criteria = If(conditions.Count = 0, Nothing, String.Join(" AND ", conditions))
-            Dim view As DataView = TryCast(GridControl.DataSource, DataView)
             If view IsNot Nothing Then view.RowFilter = criteria
             RaiseEvent ColumnFilterChanged(Me, EventArgs.Empty)
         End Sub
@@ -381,9 +458,9 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
         ''' <summary>DBNull for an empty cell; Nothing with no focused record.</summary>
         Public Function GetFocusedRowCellValue(ByVal fieldName As String) As Object
             If GridControl.CurrentRow Is Nothing Then Return Nothing
-            Dim item As DataRowView = TryCast(GridControl.CurrentRow.DataBoundItem, DataRowView)
-            If item Is Nothing Then Return Nothing
-            Return item(fieldName)
+            Dim record As DataRow = TryCast(GridControl.CurrentRow.Tag, DataRow)
+            If record Is Nothing Then Return Nothing
+            Return record(fieldName)
         End Function
 
         Public Function GetFocusedRowCellDisplayText(ByVal fieldName As String) As String
@@ -401,18 +478,17 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
         End Property
 
         Public Sub DeleteSelectedRows()
-            Dim row As DataGridViewRow = GridControl.CurrentRow
-            If row Is Nothing OrElse row.IsNewRow Then Return
-            Dim item As DataRowView = TryCast(row.DataBoundItem, DataRowView)
-            If item IsNot Nothing Then item.Delete()
+            If GridControl.CurrentRow Is Nothing Then Return
+            Dim record As DataRow = TryCast(GridControl.CurrentRow.Tag, DataRow)
+            If record IsNot Nothing Then record.Delete()
         End Sub
 
         ''' <summary>Focuses the empty row at the bottom and starts editing its first cell.</summary>
         Public Sub AddNewRow()
             Dim grid As XtraGrid.GridControl = GridControl
-            If grid.NewRowIndex < 0 Then Return
+            If OptionsView.NewItemRowPosition = NewItemRowPosition.None OrElse grid.RowCount = 0 Then Return
             grid.Focus()
-            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(grid.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index)
+            grid.CurrentCell = grid.Rows(grid.RowCount - 1).Cells(grid.Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(c) c.DisplayIndex).First().Index)
             grid.BeginEdit(True)
         End Sub
 
@@ -425,7 +501,7 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
             Dim layout As DataTable = NewLayoutTable()
             For Each column As GridColumn In Columns
                 Dim order As Data.ColumnSortOrder = Data.ColumnSortOrder.None
-                If GridControl.SortedColumn Is column.Column Then order = If(GridControl.SortOrder = SortOrder.Descending, Data.ColumnSortOrder.Descending, Data.ColumnSortOrder.Ascending)
+                If column Is sortColumn Then order = If(sortOrder = SortOrder.Descending, Data.ColumnSortOrder.Descending, Data.ColumnSortOrder.Ascending)
                 layout.Rows.Add(column.Name, column.Column.DisplayIndex, column.Width, order)
             Next
             layout.WriteXml(xmlFile, XmlWriteMode.WriteSchema)
@@ -439,7 +515,7 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
                 If column Is Nothing OrElse column.Column.DataGridView Is Nothing Then Continue For
                 column.Width = CInt(saved("Width"))
                 column.Column.DisplayIndex = CInt(saved("VisibleIndex"))
-                If CInt(saved("SortOrder")) <> Data.ColumnSortOrder.None Then GridControl.Sort(column.Column, If(CInt(saved("SortOrder")) = Data.ColumnSortOrder.Descending, ListSortDirection.Descending, ListSortDirection.Ascending))
+                If CInt(saved("SortOrder")) <> Data.ColumnSortOrder.None Then SortBy(column, If(CInt(saved("SortOrder")) = Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.Ascending))
             Next
         End Sub
 
