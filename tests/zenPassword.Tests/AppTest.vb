@@ -88,10 +88,31 @@ Public MustInherit Class AppTest
         Return Nothing
     End Function
 
+    ''' <summary>Clicks a grid cell, then gives each xdotool command (keys, typing) on the display, as a user does.</summary>
+    Protected Shared Sub TypeInGrid(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal ParamArray commands As String())
+        Dim cell As Rectangle = Main.GridControl1.GetCellDisplayRectangle(columnIndex, rowIndex, False)
+        Dim point As Point = Main.GridControl1.PointToScreen(New Point(cell.X + 10, cell.Y + cell.Height \ 2))
+        For Each command As String In {"mousemove " & point.X & " " & point.Y & " click 1"}.Concat(commands)
+            Process.Start("xdotool", command).WaitForExit()
+            Pump(300)
+        Next
+    End Sub
+
+    ''' <summary>Runs the thread's message loop as the program's start does (DoEvents passes no keys through the forms), for a time or until a condition holds.</summary>
+    Protected Shared Sub Pump(ByVal milliseconds As Integer, Optional ByVal until As Func(Of Boolean) = Nothing)
+        Dim timeout As Date = Now.AddMilliseconds(milliseconds)
+        Dim context As New ApplicationContext()
+        Using timer As New Timer With {.Interval = 20}
+            AddHandler timer.Tick, Sub() If Now > timeout OrElse (until IsNot Nothing AndAlso until()) Then context.ExitThread()
+            timer.Start()
+            Application.Run(context)
+        End Using
+    End Sub
+
     ''' <summary>Puts the grid's focus on the record with this name.</summary>
     Protected Shared Sub Focus(ByVal name As String)
         For Each row As DataGridViewRow In Main.GridControl1.Rows
-            If Not row.IsNewRow AndAlso CStr(row.Cells(0).Value) = name Then Main.GridControl1.CurrentCell = row.Cells(0)
+            If CStr(row.Cells(0).Value) = name Then Main.GridControl1.CurrentCell = row.Cells(0)
         Next
     End Sub
 

@@ -14,7 +14,7 @@ Public Class FileTests
     End Sub
 
     Private Shared Function GridNames() As String()
-        Return Main.GridControl1.Rows.Cast(Of DataGridViewRow)().Where(Function(row) Not row.IsNewRow).Select(Function(row) CStr(row.Cells(0).Value)).ToArray()
+        Return Main.GridControl1.Rows.Cast(Of DataGridViewRow)().Select(Function(row) CStr(row.Cells(0).Value)).Where(Function(name) name <> "").ToArray()
     End Function
 
     ''' <summary>Answers frmOpenSave: focuses the file (or keeps the first folder) and types the name, presses Open or Save, and cancels a dialog that stays.</summary>

@@ -15,16 +15,13 @@ Public Class RecordTests
     End Sub
 
     Private Shared Function GridRecords() As Integer
-        Return Main.GridControl1.Rows.Cast(Of DataGridViewRow)().Count(Function(row) Not row.IsNewRow)
+        Return Main.GridControl1.Rows.Cast(Of DataGridViewRow)().Count(Function(row) Not IsNothing(row.Cells(0).Value))
     End Function
 
     <Fact>
     Public Sub AddRecord_TypedRowIsKeptInTheDataSet()
         Start()
-        Main.Activate()
-        SendKeys.SendWait("^r")
-        SendKeys.SendWait("Bank{TAB}jo{TAB}secret{ENTER}")
-        Application.DoEvents()
+        TypeInGrid(0, 0, "key ctrl+r", "type Bank", "key Tab", "type jo", "key Tab", "type secret", "key Return")
         Assert.Equal(New Object() {"Bank", "jo", "secret"}, Main.dtPasswordRecord.Rows(0).ItemArray)
         Assert.True(Main.dsPassword.HasChanges)
     End Sub
@@ -32,12 +29,7 @@ Public Class RecordTests
     <Fact>
     Public Sub EditRecord_ChangeIsNoticedOnNew()
         StartWith({"Bank", "jo", "secret"})
-        Main.Activate()
-        Main.GridControl1.Focus()
-        Focus("Bank")
-        Main.GridControl1.CurrentCell = Main.GridControl1.CurrentRow.Cells(1)
-        SendKeys.SendWait("ann{ENTER}")
-        Application.DoEvents()
+        TypeInGrid(0, 1, "type ann", "key Return")
         Dim seen As List(Of String) = Answering(Sub() Choose("&New"), Press(DialogResult.No))
         Assert.Equal({"Passwords file not saved. Do you wish to continue?"}, seen)
         Assert.Equal("ann", Main.dtPasswordRecord.Rows(0)("Username"))

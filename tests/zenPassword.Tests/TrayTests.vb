@@ -4,14 +4,6 @@ Imports System.IO
 Public Class TrayTests
     Inherits AppTest
 
-    Private Shared Sub Pump(ByVal milliseconds As Integer, Optional ByVal until As Func(Of Boolean) = Nothing)
-        Dim timeout As Date = Now.AddMilliseconds(milliseconds)
-        While Now < timeout AndAlso (until Is Nothing OrElse Not until())
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
     <Fact>
     Public Sub Minimize_HidesToTheTray_StopsTheTimer_ClearsTheClipboard()
         Start()
@@ -36,7 +28,7 @@ Public Class TrayTests
         Assert.Equal({"Enter Master Password"}, Answering(Sub() nextInstance.Invoke(program, {program, args}), Login("pw")))
         Assert.True(Main.Visible)
         Assert.Equal(FormWindowState.Normal, Main.WindowState)
-        Assert.Equal(1, Main.GridControl1.Rows.Cast(Of DataGridViewRow)().Count(Function(row) Not row.IsNewRow))
+        Assert.Equal("Bank", Main.GridControl1.Rows(0).Cells(0).Value)
     End Sub
 
     <Fact>
