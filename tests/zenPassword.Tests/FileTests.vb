@@ -65,13 +65,14 @@ Public Class FileTests
     Public Sub MaintainMasterPassword_ReplacesIt_OnlyWhenBothEntriesMatch()
         SavedFile("old", {"Bank", "jo", "secret"})
         Start(Login("old"))
-        Dim mismatch As Action(Of Form) =
-            Sub(dialog)
-                NewMaster("new", "typo")(dialog)
-                Assert.True(dialog.Visible)
-                CType(dialog, frmMasterPassword).butCancel.PerformClick()
-            End Sub
-        Assert.Equal({"Maintain Master Password", "The passwords entered do not match"}, Answering(Sub() Choose("&Maintain Master Password"), mismatch, Press(DialogResult.OK)))
+        Dim refused As Func(Of String, String, Action(Of Form)) =
+            Function(password, confirmation) Sub(dialog)
+                                                 NewMaster(password, confirmation)(dialog)
+                                                 Assert.True(dialog.Visible)
+                                                 CType(dialog, frmMasterPassword).butCancel.PerformClick()
+                                             End Sub
+        Assert.Equal({"Maintain Master Password", "Please enter a master password"}, Answering(Sub() Choose("&Maintain Master Password"), refused("", ""), Press(DialogResult.OK)))
+        Assert.Equal({"Maintain Master Password", "The passwords entered do not match"}, Answering(Sub() Choose("&Maintain Master Password"), refused("new", "typo"), Press(DialogResult.OK)))
         Assert.Equal("old", Main.ReturnMasterPassword())
         Answering(Sub() Choose("&Maintain Master Password"), NewMaster("new", "new"))
         Assert.Equal("The new Master Password was saved", Main.lblStatusBar.Caption)
@@ -89,12 +90,24 @@ Public Class FileTests
         Start()
         Settings.Path = file
         Main.dtPasswordRecord.Rows.Add("Bank", "jo", "secret")
+        Answering(Sub() Choose("&Save"), Press(DialogResult.Cancel))
+        Assert.Equal("The new Master Password was not entered. The password file could not be saved", Main.lblStatusBar.Caption)
+        Assert.False(IO.File.Exists(file))
         Assert.Equal({"Maintain Master Password"}, Answering(Sub() Choose("&Save"), NewMaster("pw", "pw")))
         Assert.Equal("The password file was saved.", Main.lblStatusBar.Caption)
         Dim text As String = IO.File.ReadAllText(file)
         Assert.DoesNotContain("Bank", text)
         Assert.DoesNotContain("secret", text)
         Assert.False(Main.dsPassword.HasChanges)
+    End Sub
+
+    <Fact>
+    Public Sub Save_SaysWhenTheFileCannotBeWritten()
+        Start()
+        Main.UpdateMasterPasswordDataTable("pw")
+        Settings.Path = Path.Combine(Folder, "missing", "vault.zpf")
+        Assert.Equal({"The password file could not be saved"}, Answering(Sub() Choose("&Save"), Press(DialogResult.OK)))
+        Assert.True(Main.dsPassword.HasChanges)
     End Sub
 
     <Fact>
