@@ -155,6 +155,16 @@ Namespace Global.DevExpress.XtraEditors
             End Set
         End Property
 
+        Private m_ShownState As FormWindowState
+
+        ''' <summary>A window manager's minimize reaches a form under Mono as a resize only; it is a state change too.</summary>
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            If MyBase.WindowState = m_ShownState Then Return
+            m_ShownState = MyBase.WindowState
+            If m_ShownState = FormWindowState.Minimized AndAlso m_WindowState <> FormWindowState.Minimized Then WindowState = FormWindowState.Minimized
+        End Sub
+
         ''' <summary>Mono ignores WM_CLOSE on a disabled form (Windows does not), so such a form is enabled first.</summary>
         Protected Overrides Sub WndProc(ByRef m As Message)
             If m.Msg = &H10 AndAlso Not Enabled Then Enabled = True
