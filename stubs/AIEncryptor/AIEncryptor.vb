@@ -1,10 +1,6 @@
 ' Stand-in for the AcceleratedIdeas AIEncryptor component, which no registry serves: AES-256 in
 ' CBC mode, its key derived from PassPhrase and SaltValue with HashType over PassPhraseStrength
 ' iterations, its IV from InitVector, the cipher text kept as Base64.
-Imports System.ComponentModel
-Imports System.IO
-Imports System.Security.Cryptography
-Imports System.Text
 
 Namespace Global.AcceleratedIdeas
 

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-
 ''' <summary>
 ''' Each test starts the program's own forms afresh (the default instances that its code calls) with
 ''' settings reset, and answers the modal dialogs its action opens.

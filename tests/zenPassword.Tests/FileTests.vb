@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Jobs 1, 2 and 10 to 15: the start, the master password and the password file.</summary>
 Public Class FileTests
     Inherits AppTest

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Jobs 21 to 24: the tray, restoring, the auto-lock and the exit.</summary>
 Public Class TrayTests
     Inherits AppTest
