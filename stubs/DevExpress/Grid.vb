@@ -1,12 +1,11 @@
 ' Stand-in for DevExpress XtraGrid, which no registry serves: the grid control is a DataGridView that
 ' its GridView fills with columns and with the rows of the bound DataView, formats, filters from an auto
 ' filter row and lays out.
-Imports System.Data
-Imports System.Text.RegularExpressions
 Imports DevExpress.XtraGrid.Columns
 
 Namespace Global.DevExpress.Data
 
+    ''' <summary>Its values are those of SortOrder.</summary>
     Public Enum ColumnSortOrder
         None
         Ascending
@@ -266,19 +265,19 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
             AddHandler grid.EditingControlShowing, AddressOf ShowEditor
             AddHandler grid.CellEndEdit, AddressOf EndCellEdit
             AddHandler grid.ColumnHeaderMouseClick, AddressOf SortByHeader
-            If SortInfo.Count > 0 Then SortBy(SortInfo(0).Column, If(SortInfo(0).SortOrder = Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.Ascending))
+            If SortInfo.Count > 0 Then SortBy(SortInfo(0).Column, CType(SortInfo(0).SortOrder, SortOrder))
         End Sub
 
         Private Function ColumnAt(ByVal index As Integer) As GridColumn
             Return Columns.Find(Function(c) c.Column.Index = index AndAlso c.Column.DataGridView IsNot Nothing)
         End Function
 
-        ''' <summary>Shows the grid control's DataView, sorted by the view's sort column.</summary>
+        ''' <summary>Shows the grid control's DataView, sorted by the view's sort column; the sort is set before the view is listened to, so the grid is filled once.</summary>
         Friend Sub Bind()
             If view IsNot Nothing Then RemoveHandler view.ListChanged, AddressOf Fill
             view = TryCast(GridControl.DataSource, DataView)
-            If view IsNot Nothing Then AddHandler view.ListChanged, AddressOf Fill
             SortBy(sortColumn, sortOrder)
+            If view IsNot Nothing Then AddHandler view.ListChanged, AddressOf Fill
             Fill(Nothing, Nothing)
         End Sub
 
@@ -500,9 +499,7 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
         Public Sub SaveLayoutToXml(ByVal xmlFile As String)
             Dim layout As DataTable = NewLayoutTable()
             For Each column As GridColumn In Columns
-                Dim order As Data.ColumnSortOrder = Data.ColumnSortOrder.None
-                If column Is sortColumn Then order = If(sortOrder = SortOrder.Descending, Data.ColumnSortOrder.Descending, Data.ColumnSortOrder.Ascending)
-                layout.Rows.Add(column.Name, column.Column.DisplayIndex, column.Width, order)
+                layout.Rows.Add(column.Name, column.Column.DisplayIndex, column.Width, If(column Is sortColumn, sortOrder, SortOrder.None))
             Next
             layout.WriteXml(xmlFile, XmlWriteMode.WriteSchema)
         End Sub
@@ -515,7 +512,7 @@ Namespace Global.DevExpress.XtraGrid.Views.Grid
                 If column Is Nothing OrElse column.Column.DataGridView Is Nothing Then Continue For
                 column.Width = CInt(saved("Width"))
                 column.Column.DisplayIndex = CInt(saved("VisibleIndex"))
-                If CInt(saved("SortOrder")) <> Data.ColumnSortOrder.None Then SortBy(column, If(CInt(saved("SortOrder")) = Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.Ascending))
+                If CInt(saved("SortOrder")) <> SortOrder.None Then SortBy(column, CType(saved("SortOrder"), SortOrder))
             Next
         End Sub
 
