@@ -151,6 +151,7 @@ Namespace Global.DevExpress.XtraEditors
             Set(ByVal value As FormWindowState)
                 m_WindowState = value
                 MyBase.WindowState = value
+                m_ShownState = value
                 OnClientSizeChanged(EventArgs.Empty)
             End Set
         End Property

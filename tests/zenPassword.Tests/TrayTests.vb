@@ -15,6 +15,29 @@ Public Class TrayTests
     End Sub
 
     <Fact>
+    Public Sub WindowManagerMinimize_HidesToTheTrayAfterEachRestore()
+        SavedFile("pw", {"Bank", "jo", "secret"})
+        Start(Login("pw"))
+        For round As Integer = 1 To 2
+            Clipboard.SetText("secret")
+            WindowManager("-f _NET_WM_STATE 32a -set _NET_WM_STATE _NET_WM_STATE_HIDDEN")
+            Assert.Equal(FormWindowState.Minimized, Main.WindowState)
+            Assert.False(Main.Visible)
+            Assert.True(Main.NotifyIcon1.Visible)
+            Assert.False(Main.InactiveTimer1.Enabled)
+            Assert.False(Clipboard.ContainsText())
+            WindowManager("-remove _NET_WM_STATE")
+            Assert.Equal({"Enter Master Password"}, Answering(Sub() Main.ShowMainForm(), Login("pw")))
+        Next
+    End Sub
+
+    ''' <summary>Sets the main window's state property as a window manager's minimize and restore do.</summary>
+    Private Shared Sub WindowManager(ByVal arguments As String)
+        Process.Start("xprop", "-name ""zenPassword v1.0"" " & arguments).WaitForExit()
+        Pump(500)
+    End Sub
+
+    <Fact>
     Public Sub SecondStart_RestoresTheMinimizedWindow_BehindTheLoginPrompt()
         SavedFile("pw", {"Bank", "jo", "secret"})
         Start(Login("pw"))
