@@ -447,7 +447,12 @@ Namespace Global.DevExpress.XtraLayout
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ''' <summary>The automatic tab order (DevExpress's default): the items' controls by place, top to bottom, then left to right.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Dim items As LayoutControlItem() = Root.Items.OfType(Of LayoutControlItem)().OrderBy(Function(item) item.Location.Y).ThenBy(Function(item) item.Location.X).ToArray()
+            For index As Integer = 0 To items.Length - 1
+                items(index).Control.TabIndex = index
+            Next
         End Sub
     End Class
 

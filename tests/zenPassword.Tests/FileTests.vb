@@ -134,6 +134,27 @@ Public Class FileTests
         Assert.Equal({"Open Passwords File", "There was an error loading the password file"}, seen)
     End Sub
 
+    ''' <summary>Answers frmOpenSave with the control that has the keyboard and the next two that Tab gives it to, then cancels.</summary>
+    Private Shared Function Tabbing(ByVal names As List(Of String)) As Action(Of Form)
+        Return Sub(dialog)
+                   For tabs As Integer = 0 To 2
+                       names.Add(dialog.ActiveControl.Name)
+                       dialog.SelectNextControl(dialog.ActiveControl, True, True, True, True)
+                   Next
+                   Press(DialogResult.Cancel)(dialog)
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub OpenAndSaveAs_KeyboardStartsInTheTree_AndTabGoesAcrossThenDown()
+        Dim open As New List(Of String), save As New List(Of String)
+        Start()
+        Answering(Sub() Choose("&Open..."), Tabbing(open))
+        Answering(Sub() Choose("Save &As..."), Tabbing(save))
+        Assert.Equal({"TreeList1", "cboFiletype", "butCancel"}, open)
+        Assert.Equal({"TreeList1", "txtFilename", "butOpenOrSave"}, save)
+    End Sub
+
     <Fact>
     Public Sub NewFile_AsksAboutUnsavedChanges_ThenEmptiesTheGrid()
         SavedFile("pw", {"Bank", "jo", "secret"})
