@@ -57,6 +57,7 @@ Partial Public Class frmMain
             Me.Cursor = Cursors.WaitCursor
             frmAbout.AboutFormMode = frmAbout.AboutFormModeTypes.ReminderDialog
             frmAbout.ShowDialog()
+            Me.Cursor = Cursors.Default
         End If
 
         LoadGridViewLayout()
@@ -72,6 +73,7 @@ Partial Public Class frmMain
         Else
             dtPasswordRecord.Clear()
             dtMasterPassword.Clear()
+            My.Settings.Path = ""
         End If
 
     End Sub
@@ -363,7 +365,11 @@ Partial Public Class frmMain
             Dim returnValue As DialogResult
             returnValue = XtraMessageBox.Show("Do you wish to save the passwords file?", "Query", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
             If returnValue = Windows.Forms.DialogResult.Yes Then
-                SaveXMLFile(False, My.Settings.Path)
+                If String.IsNullOrEmpty(My.Settings.Path) = False Then
+                    SaveXMLFile(False, My.Settings.Path)
+                Else
+                    SaveAs()
+                End If
             End If
         End If
 
@@ -543,6 +549,7 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
         frmAbout.AboutFormMode = frmAbout.AboutFormModeTypes.AboutDialog
         frmAbout.ShowDialog()
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub BarButtonItem19_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butShowPasswordFileLocation.ItemClick

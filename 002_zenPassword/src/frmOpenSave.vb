@@ -124,13 +124,13 @@ Public Class frmOpenSave
     Private Sub InitaliseDrives(ByVal pNode As TreeListNode)
 
         TreeList1.BeginUnboundLoad()
-        ' The Catch sits outside the loop. If reading one drive throws (e.g. VolumeLabel or
-        ' HasFiles on a drive that is not ready), later drives are not added.
+        ' A Try per drive, as for folders: if reading one drive throws (e.g. VolumeLabel or
+        ' HasFiles on a drive that is not ready), the later drives are still added.
         Dim strAllDrives() As DriveInfo = DriveInfo.GetDrives()
-        Try
-            Dim drNode As TreeListNode
-            Dim di As DriveInfo
-            For Each di In strAllDrives
+        Dim drNode As TreeListNode
+        Dim di As DriveInfo
+        For Each di In strAllDrives
+            Try
                 drNode = TreeList1.AppendNode(New Object() {di.Name, di.Name & " " & di.VolumeLabel, "Drive", Nothing}, pNode)
 
                 Select Case di.DriveType
@@ -144,9 +144,9 @@ Public Class frmOpenSave
                 drNode.HasChildren = bolHasChildren
                 drNode.Tag = True
 
-            Next
-        Catch
-        End Try
+            Catch
+            End Try
+        Next
         TreeList1.EndUnboundLoad()
     End Sub
 

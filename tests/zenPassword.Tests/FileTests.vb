@@ -53,10 +53,14 @@ Public Class FileTests
 
     <Fact>
     Public Sub ReopenLastFile_WrongMasterPasswordShowsNone()
-        SavedFile("pw", {"Bank", "jo", "secret"})
+        Dim file As String = SavedFile("pw", {"Bank", "jo", "secret"})
+        Dim saved As String = IO.File.ReadAllText(file)
         Dim seen As List(Of String) = Start(Login("guess"), Press(DialogResult.OK))
         Assert.Equal({"Enter Master Password", "You entered an incorrect master password"}, seen)
         Assert.Empty(GridNames())
+        Main.dtPasswordRecord.Rows.Add("Mail", "ann", "word")
+        Assert.Equal({"Maintain Master Password", "Save Passwords File"}, Answering(Sub() Choose("&Save"), NewMaster("new", "new")))
+        Assert.Equal(saved, IO.File.ReadAllText(file))
     End Sub
 
     <Fact>
@@ -76,10 +80,10 @@ Public Class FileTests
         Assert.Equal("The new Master Password was saved", Main.lblStatusBar.Caption)
         Answering(Sub() Choose("&Save"))
         Forms.frmMain = Nothing
-        Assert.Equal({"Enter Master Password", "You entered an incorrect master password"}, Start(Login("old"), Press(DialogResult.OK)))
-        Forms.frmMain = Nothing
         Start(Login("new"))
         Assert.Equal({"Bank"}, GridNames())
+        Forms.frmMain = Nothing
+        Assert.Equal({"Enter Master Password", "You entered an incorrect master password"}, Start(Login("old"), Press(DialogResult.OK)))
     End Sub
 
     <Fact>

@@ -80,6 +80,9 @@ Public Class TrayTests
         Start(Login("pw"))
         Assert.Equal(2, Main.dtPasswordRecord.Rows.Count)
         Assert.Equal(150, Main.GridColumn2.Width)
+        Answering(Sub() Choose("&New"))
+        Main.dtPasswordRecord.Rows.Add("Bank", "jo", "secret")
+        Assert.Equal({"Do you wish to save the passwords file?", "Save Passwords File"}, Answering(Sub() Main.Close(), Press(DialogResult.Yes)))
     End Sub
 
 End Class
