@@ -44,7 +44,7 @@ Public Class InactiveTimer
   ''' <summary>
   ''' tmrInactive ticks every 1000 ms, so the event repeats each second until input resumes.
   ''' </summary>
-  Private Sub m_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrInactive.Tick
+  Private Sub tmrInactive_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrInactive.Tick
     Dim InactiveTime As Integer = ElapsedIdleTime()
     If InactiveTime > m_InactiveInterval Then
       RaiseEvent UserInactive()

@@ -171,7 +171,7 @@ Public Class frmAbout
 
     End Sub
 
-    Private Sub butRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPurchase.Click
+    Private Sub butPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPurchase.Click
         'launch the purchase software program
         frmMain.PurchaseProgram()
 

@@ -217,7 +217,7 @@ Partial Public Class frmMain
 
     End Function
 
-    Private Sub butClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butExit.ItemClick
+    Private Sub butExit_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butExit.ItemClick
         Me.Close()
     End Sub
 
@@ -552,7 +552,7 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub BarButtonItem19_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butShowPasswordFileLocation.ItemClick
+    Private Sub butShowPasswordFileLocation_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butShowPasswordFileLocation.ItemClick
 
         Dim strMessage As String
         If My.Settings.Path <> "" Then
@@ -589,7 +589,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub BarButtonRegister_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butRegister.ItemClick
+    Private Sub butRegister_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butRegister.ItemClick
         Me.Cursor = Cursors.WaitCursor
         frmRegister.ShowDialog()
         Me.Cursor = Cursors.Default
@@ -601,7 +601,7 @@ Partial Public Class frmMain
     End Function
 
 
-    Private Sub butRegister_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butPurchase.ItemClick
+    Private Sub butPurchase_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butPurchase.ItemClick
         PurchaseProgram()
 
 
