@@ -10,7 +10,7 @@ Imports DevExpress.XtraTreeList.Data
 ''' </summary>
 Public Class frmOpenSave
 
-    Private bolFormType As FormTypes
+    Private objFormType As FormTypes
     Private strLastKeyPressed As String
 
     Private collectionItems As New System.Collections.ObjectModel.Collection(Of String)
@@ -30,10 +30,10 @@ Public Class frmOpenSave
 
     Public Property FormType() As FormTypes
         Get
-            FormType = bolFormType
+            FormType = objFormType
         End Get
         Set(ByVal Value As FormTypes)
-            bolFormType = Value
+            objFormType = Value
         End Set
     End Property
 
@@ -84,9 +84,9 @@ Public Class frmOpenSave
         End If
         TreeList1.StateImageList = ImageList1
 
-        InitialisSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.Desktop, "Desktop", Nothing)
-        InitialisSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "MyDocuments", Nothing)
-        InitaliseDrives(Nothing)
+        InitialiseSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.Desktop, "Desktop", Nothing)
+        InitialiseSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "MyDocuments", Nothing)
+        InitialiseDrives(Nothing)
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursor.Current
     End Sub
@@ -95,7 +95,7 @@ Public Class frmOpenSave
 
 #Region " Initialise Special Directories "
 
-    Private Sub InitialisSpecialDirectories(ByVal strSpecialDirectoryPath As String, ByVal strSpecialDirectoryName As String, ByVal pNode As TreeListNode)
+    Private Sub InitialiseSpecialDirectories(ByVal strSpecialDirectoryPath As String, ByVal strSpecialDirectoryName As String, ByVal pNode As TreeListNode)
 
         ' load the top node
         TreeList1.BeginUnboundLoad()
@@ -121,15 +121,15 @@ Public Class frmOpenSave
 
 #Region " Initialise Drives "
 
-    Private Sub InitaliseDrives(ByVal pNode As TreeListNode)
+    Private Sub InitialiseDrives(ByVal pNode As TreeListNode)
 
         TreeList1.BeginUnboundLoad()
         ' A Try per drive, as for folders: if reading one drive throws (e.g. VolumeLabel or
         ' HasFiles on a drive that is not ready), the later drives are still added.
-        Dim strAllDrives() As DriveInfo = DriveInfo.GetDrives()
+        Dim drives() As DriveInfo = DriveInfo.GetDrives()
         Dim drNode As TreeListNode
         Dim di As DriveInfo
-        For Each di In strAllDrives
+        For Each di In drives
             Try
                 drNode = TreeList1.AppendNode(New Object() {di.Name, di.Name & " " & di.VolumeLabel, "Drive", Nothing}, pNode)
 
@@ -200,10 +200,10 @@ Public Class frmOpenSave
                 Dim FileType As SupportedFileTypes = ReturnFileType(fi.FullName)
                 If Not (FileType = SupportedFileTypes.UnsupportedFileType) Then
                     ' Decimal kilobytes, e.g. 2500 bytes shows as "2.5".
-                    Dim intSize As Double = fi.Length / 1000
+                    Dim dblSize As Double = fi.Length / 1000
                     ' For files the Path column is the containing directory. Path & "\" & Name
                     ' then rebuilds the full file path.
-                    Dim n As TreeListNode = TreeList1.AppendNode(New Object() {fi.DirectoryName, fi.Name, "File", intSize.ToString}, pNode)
+                    Dim n As TreeListNode = TreeList1.AppendNode(New Object() {fi.DirectoryName, fi.Name, "File", dblSize.ToString}, pNode)
                     If FileType = SupportedFileTypes.FolderLink Then n.StateImageIndex = 6
                     If FileType = SupportedFileTypes.PasswordFile Then n.StateImageIndex = 7
                     n.HasChildren = False
@@ -501,7 +501,7 @@ Public Class frmOpenSave
             Exit Sub
         End If
 
-        Dim strLastKeyPressed As String = e.KeyData.ToString.Substring(0, 1).ToUpper
+        Dim strKeyPressed As String = e.KeyData.ToString.Substring(0, 1).ToUpper
 
         Dim nodeCol As New DevExpress.XtraTreeList.Nodes.TreeListNodes(TreeList1)
         ' At top level the focused node's own children are searched. Deeper down, its siblings are
@@ -514,13 +514,13 @@ Public Class frmOpenSave
 
         ' Counts siblings starting with the letter, so the cycle knows when every one has been
         ' visited.
-        Dim intNodeWithKeyCOunter As Integer = 0
+        Dim intNodeWithKeyCounter As Integer = 0
         Dim objTreeListNode1 As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim strFirstLetterUpper As String
         For Each objTreeListNode1 In nodeCol
             strFirstLetterUpper = CType(objTreeListNode1(1), System.Object).ToString.Substring(0, 1).ToUpper
-            If strFirstLetterUpper = strLastKeyPressed Then
-                intNodeWithKeyCOunter += 1
+            If strFirstLetterUpper = strKeyPressed Then
+                intNodeWithKeyCounter += 1
             End If
         Next
 
@@ -530,12 +530,12 @@ Public Class frmOpenSave
         For Each objTreeListNode In nodeCol
             strFirstLetter = CType(objTreeListNode(1), System.Object).ToString.Substring(0, 1).ToUpper
             strFullString = CType(objTreeListNode(1), System.Object).ToString
-            If strFirstLetter = strLastKeyPressed And Not collectionItems.Contains(strFullString) Then
+            If strFirstLetter = strKeyPressed And Not collectionItems.Contains(strFullString) Then
                 TreeList1.FocusedNode = objTreeListNode
                 collectionItems.Add(strFullString)
                 ' e.g. siblings "Alpha", "Apple", "Bravo" and key A: Alpha, then Apple (2 of 2
                 ' visited, list cleared), then Alpha again.
-                If strFirstLetter = strLastKeyPressed And collectionItems.Count = intNodeWithKeyCOunter Then
+                If strFirstLetter = strKeyPressed And collectionItems.Count = intNodeWithKeyCounter Then
                     collectionItems.Clear()
                 End If
                 Exit For
