@@ -68,7 +68,7 @@ Public Class frmAbout
     Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Load the version text
-        Dim appName As String = My.Application.Info.AssemblyName.ToString
+        Dim appName As String = My.Application.Info.AssemblyName
         Dim versionText As String = frmMain.ReturnApplicationVersion
 
         lblApplicationTitle.Text = appName & " v" & versionText
@@ -130,7 +130,7 @@ Public Class frmAbout
 
         Else
 
-            lblCopyright.Text = My.Application.Info.Copyright.ToString
+            lblCopyright.Text = My.Application.Info.Copyright
             lbCaption2.Text = "An Application by Elravio Software"
 
         End If

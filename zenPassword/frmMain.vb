@@ -115,7 +115,7 @@ Partial Public Class frmMain
         If dtMasterPassword.Rows.Count > 0 Then
             dtMasterPassword.Rows.RemoveAt(0)
         End If
-        dtMasterPassword.Rows.Add(CType(strMasterPassword, Object))
+        dtMasterPassword.Rows.Add(strMasterPassword)
 
     End Sub
 
@@ -407,8 +407,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub DeleteRowFromGridControl()
-        Dim currentValue As String
-        currentValue = GridView1.GetFocusedRowCellDisplayText("Name")
         GridView1.DeleteSelectedRows()
         Me.lblStatusBar.Caption = "Password Record Deleted"
     End Sub
@@ -520,8 +518,7 @@ Partial Public Class frmMain
         Dim strHelpFilePath As String = "http://www.softwarehouse.example/zenPasswordManual.html"
         Dim appProcess As Process
         appProcess = New Process
-        Dim startInfo As String = strHelpFilePath
-        appProcess.StartInfo.FileName = startInfo
+        appProcess.StartInfo.FileName = strHelpFilePath
         Try
             appProcess.Start()
         Catch ex As Exception
@@ -622,10 +619,10 @@ Partial Public Class frmMain
                                ByVal formatProvider As IFormatProvider) As String _
                Implements ICustomFormatter.Format
 
-            Dim bStr As String = arg.ToString()
+            Dim strValue As String = arg.ToString()
             If formatString = "p" Then Return "********"
 
-            Return bStr
+            Return strValue
 
         End Function
     End Class

@@ -87,8 +87,6 @@ Public Class frmOpenSave
         InitialiseSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.Desktop, "Desktop", Nothing)
         InitialiseSpecialDirectories(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "MyDocuments", Nothing)
         InitialiseDrives(Nothing)
-
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursor.Current
     End Sub
 
 #End Region
@@ -243,13 +241,12 @@ Public Class frmOpenSave
 
     Private Function ReturnLinkTarget(ByVal strLinkPath As String) As Object
         Dim ShortCut
-        Dim StrOrigPath, StrNewPath
+        Dim StrOrigPath
         Dim Shellobj
 
         Shellobj = CreateObject("WScript.Shell")
         ShortCut = Shellobj.CreateShortcut(strLinkPath)
         StrOrigPath = ShortCut.TargetPath
-        StrNewPath = ShortCut.IconLocation
 
         Return StrOrigPath
     End Function
@@ -349,7 +346,6 @@ Public Class frmOpenSave
 #Region " Save "
 
     Private Sub SavePasswordFile()
-        Dim c As Cursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' The dialog stays disabled while saving. Each path that returns to it re-enables it.
         Me.Enabled = False
@@ -363,10 +359,9 @@ Public Class frmOpenSave
             ' folder itself for a folder node, or the file's directory for a file node.
             Dim objTreeListNode As TreeListNode = TreeList1.Selection(0)
             Dim strFilePath As String = CType(objTreeListNode(0), String)
-            Dim T As New IO.FileInfo(strFilePath & "\" & txtFilename.Text)
-            Dim strFileNamePath As String = strFilePath & "\" & txtFilename.Text
+            Dim objFileInfo As New IO.FileInfo(strFilePath & "\" & txtFilename.Text)
             ' e.g. folder "C:\Docs" with "vault.txt" becomes "C:\Docs\vault.zpf".
-            strFileNamePath = ReturnUpdatedFileExtension(T)
+            Dim strFileNamePath As String = ReturnUpdatedFileExtension(objFileInfo)
 
             ' The existence check uses the corrected name, so the prompt refers to the file that
             ' will actually be written.
@@ -503,7 +498,7 @@ Public Class frmOpenSave
 
         Dim strKeyPressed As String = e.KeyData.ToString.Substring(0, 1).ToUpper
 
-        Dim nodeCol As New DevExpress.XtraTreeList.Nodes.TreeListNodes(TreeList1)
+        Dim nodeCol As DevExpress.XtraTreeList.Nodes.TreeListNodes
         ' At top level the focused node's own children are searched. Deeper down, its siblings are
         ' searched.
         If TreeList1.FocusedNode.ParentNode Is Nothing Then
@@ -518,7 +513,7 @@ Public Class frmOpenSave
         Dim objTreeListNode1 As DevExpress.XtraTreeList.Nodes.TreeListNode
         Dim strFirstLetterUpper As String
         For Each objTreeListNode1 In nodeCol
-            strFirstLetterUpper = CType(objTreeListNode1(1), System.Object).ToString.Substring(0, 1).ToUpper
+            strFirstLetterUpper = objTreeListNode1(1).ToString.Substring(0, 1).ToUpper
             If strFirstLetterUpper = strKeyPressed Then
                 intNodeWithKeyCounter += 1
             End If
@@ -528,8 +523,8 @@ Public Class frmOpenSave
         Dim strFirstLetter As String
         Dim strFullString As String
         For Each objTreeListNode In nodeCol
-            strFirstLetter = CType(objTreeListNode(1), System.Object).ToString.Substring(0, 1).ToUpper
-            strFullString = CType(objTreeListNode(1), System.Object).ToString
+            strFirstLetter = objTreeListNode(1).ToString.Substring(0, 1).ToUpper
+            strFullString = objTreeListNode(1).ToString
             If strFirstLetter = strKeyPressed And Not collectionItems.Contains(strFullString) Then
                 TreeList1.FocusedNode = objTreeListNode
                 collectionItems.Add(strFullString)

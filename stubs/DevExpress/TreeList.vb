@@ -114,10 +114,6 @@ Namespace Global.DevExpress.XtraTreeList.Nodes
 
         Private ReadOnly items As TreeNodeCollection
 
-        Public Sub New(ByVal treeList As TreeList)
-            items = treeList.Nodes
-        End Sub
-
         Friend Sub New(ByVal items As TreeNodeCollection)
             Me.items = items
         End Sub
