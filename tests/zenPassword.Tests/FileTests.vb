@@ -1,4 +1,4 @@
-''' <summary>Jobs 1, 2 and 10 to 15: the start, the master password and the password file.</summary>
+''' <summary>The start, the master password and the password file.</summary>
 Public Class FileTests
     Inherits AppTest
 

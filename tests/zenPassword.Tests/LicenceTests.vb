@@ -1,4 +1,4 @@
-''' <summary>Jobs 16 to 20 and 25: about, trial, registration, purchase and help.</summary>
+''' <summary>About, trial, registration, purchase and help.</summary>
 Public Class LicenceTests
     Inherits AppTest
 

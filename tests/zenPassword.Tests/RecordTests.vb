@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Jobs 3 to 9: the password records in the grid.</summary>
+''' <summary>The password records in the grid.</summary>
 Public Class RecordTests
     Inherits AppTest
 

@@ -1,4 +1,4 @@
-''' <summary>Jobs 21 to 24: the tray, restoring, the auto-lock and the exit.</summary>
+''' <summary>The tray, restoring, the auto-lock and the exit.</summary>
 Public Class TrayTests
     Inherits AppTest
 
