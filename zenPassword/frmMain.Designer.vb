@@ -35,7 +35,7 @@ Partial Class frmMain
         Me.BarButtonItem14 = New DevExpress.XtraBars.BarButtonItem
         Me.BarButtonItem15 = New DevExpress.XtraBars.BarButtonItem
         Me.BarSubItem3 = New DevExpress.XtraBars.BarSubItem
-        Me.butMaintainPreferences = New DevExpress.XtraBars.BarButtonItem
+        Me.butMaintainMasterPassword = New DevExpress.XtraBars.BarButtonItem
         Me.butShowPasswordFileLocation = New DevExpress.XtraBars.BarButtonItem
         Me.BarSubItem5 = New DevExpress.XtraBars.BarSubItem
         Me.BarButtonItem17 = New DevExpress.XtraBars.BarButtonItem
@@ -104,7 +104,7 @@ Partial Class frmMain
         Me.BarManager1.DockControls.Add(Me.barDockControlLeft)
         Me.BarManager1.DockControls.Add(Me.barDockControlRight)
         Me.BarManager1.Form = Me
-        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarStaticItem1, Me.BarButtonItem1, Me.BarSubItem1, Me.BarButtonItem2, Me.butNew, Me.butOpen, Me.butSave, Me.butSaveAs, Me.butExit, Me.BarButtonItem8, Me.BarSubItem2, Me.BarButtonItem9, Me.BarButtonItem10, Me.BarButtonItem11, Me.BarSubItem3, Me.BarButtonItem12, Me.butMaintainPreferences, Me.lblStatusBar, Me.BarButtonItem3, Me.BarButtonItem4, Me.BarButtonItem5, Me.BarButtonItem6, Me.BarSubItem4, Me.BarButtonItem7, Me.BarButtonItem13, Me.BarButtonItem14, Me.BarButtonItem15, Me.BarSubItem5, Me.BarButtonItem16, Me.BarButtonItem17, Me.BarCheckItem1, Me.BarCheckItem2, Me.BarButtonItem18, Me.butShowPasswordFileLocation, Me.butRegister, Me.txtInactivityTimeout, Me.butPurchase, Me.BarCheckItem3, Me.butHidePasswords, Me.butShowPassword, Me.BarButtonItem19})
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarStaticItem1, Me.BarButtonItem1, Me.BarSubItem1, Me.BarButtonItem2, Me.butNew, Me.butOpen, Me.butSave, Me.butSaveAs, Me.butExit, Me.BarButtonItem8, Me.BarSubItem2, Me.BarButtonItem9, Me.BarButtonItem10, Me.BarButtonItem11, Me.BarSubItem3, Me.BarButtonItem12, Me.butMaintainMasterPassword, Me.lblStatusBar, Me.BarButtonItem3, Me.BarButtonItem4, Me.BarButtonItem5, Me.BarButtonItem6, Me.BarSubItem4, Me.BarButtonItem7, Me.BarButtonItem13, Me.BarButtonItem14, Me.BarButtonItem15, Me.BarSubItem5, Me.BarButtonItem16, Me.BarButtonItem17, Me.BarCheckItem1, Me.BarCheckItem2, Me.BarButtonItem18, Me.butShowPasswordFileLocation, Me.butRegister, Me.txtInactivityTimeout, Me.butPurchase, Me.BarCheckItem3, Me.butHidePasswords, Me.butShowPassword, Me.BarButtonItem19})
         Me.BarManager1.MainMenu = Me.Bar2
         Me.BarManager1.MaxItemId = 41
         Me.BarManager1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemTextEdit2})
@@ -207,15 +207,15 @@ Partial Class frmMain
         '
         Me.BarSubItem3.Caption = "Configuration"
         Me.BarSubItem3.Id = 14
-        Me.BarSubItem3.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.butMaintainPreferences), New DevExpress.XtraBars.LinkPersistInfo(Me.butShowPasswordFileLocation)})
+        Me.BarSubItem3.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.butMaintainMasterPassword), New DevExpress.XtraBars.LinkPersistInfo(Me.butShowPasswordFileLocation)})
         Me.BarSubItem3.Name = "BarSubItem3"
         '
-        'butMaintainPreferences
+        'butMaintainMasterPassword
         '
-        Me.butMaintainPreferences.Caption = "&Maintain Master Password"
-        Me.butMaintainPreferences.Id = 16
-        Me.butMaintainPreferences.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.M))
-        Me.butMaintainPreferences.Name = "butMaintainPreferences"
+        Me.butMaintainMasterPassword.Caption = "&Maintain Master Password"
+        Me.butMaintainMasterPassword.Id = 16
+        Me.butMaintainMasterPassword.ItemShortcut = New DevExpress.XtraBars.BarShortcut((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.M))
+        Me.butMaintainMasterPassword.Name = "butMaintainMasterPassword"
         '
         'butShowPasswordFileLocation
         '
@@ -596,7 +596,7 @@ Partial Class frmMain
     Friend WithEvents BarButtonItem10 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem11 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarSubItem3 As DevExpress.XtraBars.BarSubItem
-    Friend WithEvents butMaintainPreferences As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents butMaintainMasterPassword As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem12 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
     Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView

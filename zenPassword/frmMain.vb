@@ -350,7 +350,7 @@ Partial Public Class frmMain
     End Function
 
 
-    Private Sub butMaintainMasterPassword_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butMaintainPreferences.ItemClick
+    Private Sub butMaintainMasterPassword_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butMaintainMasterPassword.ItemClick
         Me.Cursor = Cursors.WaitCursor
         If frmMasterPassword.ShowDialog() = DialogResult.OK Then
             lblStatusBar.Caption = "The new Master Password was saved"
